@@ -172,7 +172,7 @@ Public Class GoodLanNetwork
 
     Public Sub GetPublicIP()
         Dim findIP As String = "N/A"
-        Dim findPublicIPURL As String = "https://publicip.example/publicip"
+        Dim findPublicIPURL As String = ConfigurationManager.AppSettings("PublicIPURL")
         Dim communicatorIP As WebClient = New WebClient()
         Try
             findIP = communicatorIP.DownloadString(findPublicIPURL)

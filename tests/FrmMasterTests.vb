@@ -85,4 +85,33 @@ Public Class FrmMasterTests
         End Try
     End Sub
 
+    <Fact>
+    Sub PublicIPComesFromTheConfiguredService()
+        ' Nothing listens at PublicIPURL yet
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            Assert.Equal("N/A", Form.txtPublicIP.Text)
+            Assert.Contains(Form.LsvLogs.Items.Cast(Of ListViewItem), Function(Item) Item.SubItems(1).Text = "Public IP Address" AndAlso Item.SubItems(2).Text = "Not Found")
+        Finally
+            CloseAll(Form)
+        End Try
+
+        Using Service As New HttpListener
+            Service.Prefixes.Add("http://127.0.0.1:18080/")
+            Service.Start()
+            Service.GetContextAsync().ContinueWith(Sub(Request)
+                                                       Dim Answer As Byte() = Text.Encoding.ASCII.GetBytes("203.0.113.7")
+                                                       Request.Result.Response.OutputStream.Write(Answer, 0, Answer.Length)
+                                                       Request.Result.Response.Close()
+                                                   End Sub)
+            Form = ShowMaster()
+            Try
+                Assert.Equal("203.0.113.7", Form.txtPublicIP.Text)
+                Assert.Contains(Form.LsvLogs.Items.Cast(Of ListViewItem), Function(Item) Item.SubItems(1).Text = "Found public IP Address")
+            Finally
+                CloseAll(Form)
+            End Try
+        End Using
+    End Sub
+
 End Class
