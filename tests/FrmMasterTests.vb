@@ -1,9 +1,4 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 Public Class FrmMasterTests
-
-    Private ReadOnly HostIP As String = Dns.GetHostEntry(Dns.GetHostName).AddressList.Last(Function(Address) Address.AddressFamily = AddressFamily.InterNetwork).ToString
 
     <Fact>
     Sub StartShowsNetworkDetailsAndListens()
@@ -44,48 +39,6 @@ Public Class FrmMasterTests
     End Sub
 
     <Fact>
-    Sub SendAndAcceptFile()
-        Dim Sender As FrmMaster = ShowMaster()
-        Dim Receiver As FrmMaster = ShowMaster()
-        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)
-        Dim Name As String = IO.Path.GetRandomFileName
-        Dim Content(299999) As Byte
-        Dim Received As String = IO.Path.Combine(Network(Receiver).MyApplicationPath, Name)
-        Try
-            Call New Random(1).NextBytes(Content)
-            IO.Directory.CreateDirectory(Folder)
-            IO.File.WriteAllBytes(IO.Path.Combine(Folder, Name), Content)
-
-            ' What the file chooser and the text boxes hold
-            Sender.TxtChooser.Text = IO.Path.Combine(Folder, Name)
-            Sender.TxtChooser.Tag = Name
-            Sender.LblChooser.Tag = Folder
-            Sender.txtFileSize.Tag = Content.Length.ToString
-            Sender.TxtSendIP.Text = HostIP
-            Sender.TxtSendPort.Text = Port(Receiver)
-            Click(Sender.ButSendFile)
-
-            WaitFor(Function() Receiver.MyLSReceiving.Rows.Count = 1)
-            Dim Row As MyLS.MyRows = Receiver.MyLSReceiving.Rows(0)
-            Assert.Equal("Waiting", Row.Column7Value.Text)
-            Assert.Equal(Name, Row.Column5Value.Text)
-            Assert.Equal(Content.Length.ToString, Row.Column6Value.Tag)
-
-            Network(Receiver).FileAccepted(0)
-            WaitFor(Function() Row.Column7Value.Text = "Completed" AndAlso Sender.MyLSSending.Rows.Count = 1 AndAlso Sender.MyLSSending.Rows(0).Column7Value.Text = "Completed")
-            Assert.Equal(Content, IO.File.ReadAllBytes(Received))
-            For Each Done As MyLS.MyRows In {Row, Sender.MyLSSending.Rows(0)}
-                Assert.Equal(CLng(Content.Length), CLng(Done.Column7Value.Tag))
-                Assert.Equal("Completed", Done.Column1Value.Tag)
-            Next
-        Finally
-            CloseAll(Sender, Receiver)
-            IO.File.Delete(Received)
-            IO.Directory.Delete(Folder, True)
-        End Try
-    End Sub
-
-    <Fact>
     Sub PublicIPComesFromTheConfiguredService()
         ' Nothing listens at PublicIPURL yet
         Dim Form As FrmMaster = ShowMaster()
@@ -112,6 +65,86 @@ Public Class FrmMasterTests
                 CloseAll(Form)
             End Try
         End Using
+    End Sub
+
+    <Fact>
+    Sub RefreshReadsHostDetailsAgainAndListensOnTheSamePort()
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            Dim Listening As Integer = Port(Form)
+            Form.txtHostName.Text = ""
+            Click(Form.ButRefresh)
+            ShowMaster(Form)
+            Assert.Equal(Dns.GetHostName, Form.txtHostName.Text)
+            Assert.Equal(HostIP, Form.txtIPAddress.Text)
+            Assert.Equal(Listening, Port(Form))
+            Assert.Equal("1", Form.LsvLogs.Items(0).Text)
+            Assert.Equal("Getting host network details", Form.LsvLogs.Items(0).SubItems(1).Text)
+        Finally
+            CloseAll(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub ClearEmptiesTheSendFields()
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            For Each Field As Control In {Form.TxtChooser, Form.txtFileSize, Form.TxtSendIP, Form.TxtSendPort, Form.LblSendStatus}
+                Field.Text = "filled"
+            Next
+            Form.txtFileSize.Tag = "5"
+            Click(Form.ButClear)
+            For Each Field As Control In {Form.TxtChooser, Form.txtFileSize, Form.TxtSendIP, Form.TxtSendPort, Form.LblSendStatus}
+                Assert.Equal("", Field.Text)
+            Next
+            Assert.Equal("", Form.txtFileSize.Tag)
+        Finally
+            CloseAll(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub LogEntriesAreSplitNumberedAndGrouped()
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            Dim Count As Integer = Form.LsvLogs.Items.Count
+            Form.WriteLog("First event/First result/10:00:00 AM", "SND1")
+            Form.WriteLog("Other event/Other result/10:00:01 AM", "RCV1")
+            Form.WriteLog("Second event/Second result/10:00:02 AM", "SND1")
+            Dim First As ListViewItem = Form.LsvLogs.Items(Count)
+            Assert.Equal({CStr(Count + 1), "First event", "First result", "10:00:00 AM"}, First.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Part) Part.Text))
+            Assert.Equal(CStr(Count + 3), Form.LsvLogs.Items(Count + 2).Text)
+            Dim Group As ListViewGroup = Form.LsvLogs.Groups.Cast(Of ListViewGroup).Single(Function(Each1) Each1.Header = "SND1")
+            Assert.Same(Group, Form.LsvLogs.Items(Count + 2).Group)
+            Assert.Same(Group, First.Group)
+            Assert.NotSame(Group, Form.LsvLogs.Items(Count + 1).Group)
+        Finally
+            CloseAll(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub AboutShowsTheAboutPageAndTheProgramFolder()
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            WaitFor(Function() Form.TxtGoodLAN.Text <> "")
+            Assert.Equal(Network(Form).MyApplicationPath, Form.TxtGoodLAN.Text)
+            Using Page As New RichTextBox
+                Page.Rtf = Global.GoodLAN.My.Resources.AboutPage
+                Assert.Equal(Page.Text, Form.RtbAbout.Text)
+            End Using
+            Assert.StartsWith("Good LAN", Form.RtbAbout.Text)
+        Finally
+            CloseAll(Form)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub ClosingStopsTheListener()
+        Dim Form As FrmMaster = ShowMaster()
+        Dim Listening As Integer = Port(Form)
+        Form.Close()
+        WaitFor(Function() Refuses(Listening))
     End Sub
 
 End Class

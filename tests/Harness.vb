@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -7,11 +5,22 @@ Imports System.Reflection
 ''' </summary>
 Module Harness
 
-    ' Shows a new main form and waits until its host details are in and it listens
-    Function ShowMaster() As FrmMaster
-        Dim Form As New FrmMaster
-        Form.Show()
-        WaitFor(Function() Form.ButRefresh.Enabled AndAlso Text.RegularExpressions.Regex.IsMatch(Form.Text, " : \d+ \) $"))
+    ' This machine's IPv4 address, the one GoodLanNetwork takes: the last in the host's entry
+    Friend ReadOnly HostIP As String = Dns.GetHostEntry(Dns.GetHostName).AddressList.Last(Function(Address) Address.AddressFamily = AddressFamily.InterNetwork).ToString
+
+    ' Shows a new main form (or takes a shown one) and waits until its host details are in and it
+    ' listens
+    Function ShowMaster(Optional Form As FrmMaster = Nothing) As FrmMaster
+        If Form Is Nothing Then
+            Form = New FrmMaster
+            Form.Show()
+        End If
+        Try
+            WaitFor(Function() Form.ButRefresh.Enabled AndAlso Text.RegularExpressions.Regex.IsMatch(Form.Text, " : \d+ \) $"))
+        Catch
+            CloseAll(Form)
+            Throw
+        End Try
         Return Form
     End Function
 
@@ -41,8 +50,20 @@ Module Harness
     Sub CloseAll(ParamArray Forms() As FrmMaster)
         For Each Form As FrmMaster In Forms
             Form.Close()
-            Form.Dispose()
         Next
     End Sub
+
+    ' Whether nothing listens on the port any more (Mono lets a listening socket go only once the
+    ' Accept blocked on it has returned)
+    Function Refuses(Port As Integer) As Boolean
+        Try
+            Using Client As New TcpClient
+                Client.Connect(HostIP, Port)
+            End Using
+            Return False
+        Catch ex As SocketException
+            Return True
+        End Try
+    End Function
 
 End Module
