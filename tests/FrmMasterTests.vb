@@ -114,7 +114,7 @@ Public Class FrmMasterTests
             Dim First As ListViewItem = Form.LsvLogs.Items(Count)
             Assert.Equal({CStr(Count + 1), "First event", "First result", "10:00:00 AM"}, First.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Part) Part.Text))
             Assert.Equal(CStr(Count + 3), Form.LsvLogs.Items(Count + 2).Text)
-            Dim Group As ListViewGroup = Form.LsvLogs.Groups.Cast(Of ListViewGroup).Single(Function(Each1) Each1.Header = "SND1")
+            Dim Group As ListViewGroup = Form.LsvLogs.Groups.Cast(Of ListViewGroup).Single(Function(Existing) Existing.Header = "SND1")
             Assert.Same(Group, Form.LsvLogs.Items(Count + 2).Group)
             Assert.Same(Group, First.Group)
             Assert.NotSame(Group, Form.LsvLogs.Items(Count + 1).Group)
