@@ -536,6 +536,7 @@ Public Class GoodLanNetwork
     End Sub
 
     Private Sub TCPConnect(ByVal TryServer As GLServer)
+        m_Refreshing = False
         Dim TCPClient As TcpClient = New TcpClient
         Try
             TCPClient.Connect(TryServer.ServerIP, TryServer.ServerPort)

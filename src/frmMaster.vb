@@ -273,7 +273,7 @@ Public Class FrmMaster
             MyLSReceiving.ClearAllRows()
             MyLSSending.ClearAllRows()
             ' Updates resume only after both tables are empty. This branch clears the flag, and
-            ' the confirmation branch above leaves it set.
+            ' the confirmation branch above leaves it set until the next connection, made or accepted.
             myNetwork.Refreshing = False
 
             ' Refreshing host network details 

@@ -140,6 +140,28 @@ Public Class FrmMasterTests
     End Sub
 
     <Fact>
+    Sub OpenFolderStartsExplorerWithTheProgramFolder()
+        ' An explorer.exe of the test's own, first on PATH, writes its arguments to a file
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)
+        Dim Opened As String = IO.Path.Combine(Folder, "opened")
+        Dim SearchPath As String = Environment.GetEnvironmentVariable("PATH")
+        IO.Directory.CreateDirectory(Folder)
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "explorer.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" > """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(Folder, "explorer.exe")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Folder & IO.Path.PathSeparator & SearchPath)
+        Dim Form As FrmMaster = ShowMaster()
+        Try
+            WaitFor(Function() Form.TxtGoodLAN.Text <> "")
+            Click(Form.ButGoodLAN)
+            WaitFor(Function() IO.File.Exists(Opened) AndAlso IO.File.ReadAllText(Opened).TrimEnd = Form.TxtGoodLAN.Text)
+        Finally
+            CloseAll(Form)
+            Environment.SetEnvironmentVariable("PATH", SearchPath)
+            IO.Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+    <Fact>
     Sub ClosingStopsTheListener()
         Dim Form As FrmMaster = ShowMaster()
         Dim Listening As Integer = Port(Form)

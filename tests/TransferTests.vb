@@ -12,7 +12,7 @@ Public Class TransferTests
 
     ' Fills what the file chooser and the text boxes would hold, clicks Send file and waits for
     ' the receiver's row
-    Private Function Offer() As MyLS.MyRows
+    Private Function Offer(Optional SenderRefreshing As Boolean = False) As MyLS.MyRows
         Sender = ShowMaster()
         Receiver = ShowMaster()
         Call New Random(1).NextBytes(Content)
@@ -24,6 +24,7 @@ Public Class TransferTests
         Sender.txtFileSize.Tag = Content.Length.ToString
         Sender.TxtSendIP.Text = HostIP
         Sender.TxtSendPort.Text = Port(Receiver)
+        Network(Sender).Refreshing = SenderRefreshing
         Click(Sender.ButSendFile)
         WaitFor(Function() Receiver.MyLSReceiving.Rows.Count = 1 AndAlso Sender.MyLSSending.Rows.Count = 1)
         Return Receiver.MyLSReceiving.Rows(0)
@@ -70,6 +71,15 @@ Public Class TransferTests
         Assert.NotEqual(Name, NewName)
         Assert.Equal(Content, IO.File.ReadAllBytes(ReceivedPath(NewName)))
         Assert.Equal("older file", IO.File.ReadAllText(ReceivedPath(Name)))
+    End Sub
+
+    <Fact>
+    Sub SendAfterAConfirmedRefreshGetsItsStatus()
+        ' The confirmed branch of Refresh leaves the sender's network refreshing
+        Offer(SenderRefreshing:=True)
+        ReceivedPath(Name)
+        Network(Receiver).FileAccepted(0)
+        WaitFor(Function() Sender.MyLSSending.Rows(0).Column1Value.Tag = "Completed")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

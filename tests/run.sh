@@ -8,13 +8,19 @@ set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build GoodLAN.Tests.vbproj || exit 1
+log=$(mktemp)
+trap 'rm -f "$log"' EXIT
 passed=0
 failed=0
 for test in $(dotnet test GoodLAN.Tests.vbproj --no-build --list-tests | sed -n 's/^    //p'); do
   result=failed
   for try in 1 2 3; do
-    output=$(timeout -k 5 60 xvfb-run -a dotnet test GoodLAN.Tests.vbproj --no-build --filter "FullyQualifiedName=$test" --logger "console;verbosity=normal" 2>&1)
-    pkill -9 -f testhost.net48.exe
+    # timeout leads a process group of its own: ending that group ends this try's processes only
+    timeout -k 5 60 xvfb-run -a dotnet test GoodLAN.Tests.vbproj --no-build --filter "FullyQualifiedName=$test" --logger "console;verbosity=normal" >"$log" 2>&1 &
+    pid=$!
+    wait $pid
+    kill -9 -- -$pid 2>/dev/null
+    output=$(<"$log")
     if grep -q "^  Passed $test " <<<"$output"; then result=passed; break; fi
     echo "$output"
     echo "$test: try $try did not pass"
