@@ -118,6 +118,12 @@ Public Class FrmMaster
     ''' </summary>
     Public Sub WriteLog(LogConetnt As String, GroupName As String)
 
+        ' The entry is made on the form's thread
+        If Me.InvokeRequired Then
+            Me.Invoke(Sub() WriteLog(LogConetnt, GroupName))
+            Return
+        End If
+
         Dim GroupFound As Boolean
         Dim LogParts() As String
         Dim LogItem As New ListViewItem
@@ -161,6 +167,11 @@ Public Class FrmMaster
     ''' Adds a new file transfer row and returns its status label
     ''' </summary>
     Public Function FillFileInfo(Details As String, Receiving As Boolean) As Label
+
+        ' The row is made on the form's thread
+        If Me.InvokeRequired Then
+            Return Me.Invoke(Function() FillFileInfo(Details, Receiving))
+        End If
 
         ' Split transfer details
         Dim FileDetails() As String = Details.Split("/"c)

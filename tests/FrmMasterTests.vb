@@ -11,7 +11,11 @@ Public Class FrmMasterTests
             Assert.Equal("Good LAN ( " & HostIP & " : " & Port(Form) & " ) ", Form.Text)
             Assert.Equal("Getting host network details", Form.LsvLogs.Items(0).SubItems(1).Text)
 
-            ' A connecting host that sends file details gets a waiting row
+            ' A connecting host that sends file details gets a waiting row, made on the form's thread
+            Dim Resizers As New List(Of Threading.Thread)
+            For Each Panel As Control In Form.MyLSReceiving.Controls
+                AddHandler Panel.SizeChanged, Sub() Resizers.Add(Threading.Thread.CurrentThread)
+            Next
             Using Client As New TcpClient
                 Client.Connect(HostIP, Port(Form))
                 Dim Details As Byte() = Text.Encoding.ASCII.GetBytes("user/host/1.2.3.4:5/6.7.8.9:10/a.txt/2048/dir/END")
@@ -20,6 +24,8 @@ Public Class FrmMasterTests
             End Using
             Assert.Equal("a.txt", Form.MyLSReceiving.Rows(0).Column5Value.Text)
             Assert.Equal("Waiting", Form.MyLSReceiving.Rows(0).Column7Value.Text)
+            Assert.NotEmpty(Resizers)
+            Assert.All(Resizers, Sub(Resizer) Assert.Same(Threading.Thread.CurrentThread, Resizer))
         Finally
             CloseAll(Form)
         End Try
