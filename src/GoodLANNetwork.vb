@@ -187,20 +187,22 @@ Public Class GoodLanNetwork
 
     Public Sub CloseAllConnections()
         Try
-            For Each ConnectingClient As FileTransfer In AcceptedClients
-                If ConnectingClient.TcpConnection.Connected And ConnectingClient.TcpConnection.Client.Connected Then
-                    ConnectingClient.TcpConnection.GetStream.Close()
-                    ConnectingClient.TcpConnection.Close()
-                End If
-            Next
-            For Each ConnectionToServer As FileTransfer In Clients
-                If ConnectionToServer.TcpConnection.Connected And ConnectionToServer.TcpConnection.Client.Connected Then
-                    ConnectionToServer.TcpConnection.GetStream.Close()
-                    ConnectionToServer.TcpConnection.Close()
-                End If
-            Next
-            AcceptedClients.Clear()
-            Clients.Clear()
+            SyncLock AcceptedClients
+                For Each ConnectingClient As FileTransfer In AcceptedClients
+                    If ConnectingClient.TcpConnection.Connected And ConnectingClient.TcpConnection.Client.Connected Then
+                        ConnectingClient.TcpConnection.GetStream.Close()
+                        ConnectingClient.TcpConnection.Close()
+                    End If
+                Next
+                For Each ConnectionToServer As FileTransfer In Clients
+                    If ConnectionToServer.TcpConnection.Connected And ConnectionToServer.TcpConnection.Client.Connected Then
+                        ConnectionToServer.TcpConnection.GetStream.Close()
+                        ConnectionToServer.TcpConnection.Close()
+                    End If
+                Next
+                AcceptedClients.Clear()
+                Clients.Clear()
+            End SyncLock
         Catch ex As Exception
 
         End Try
@@ -240,9 +242,11 @@ Public Class GoodLanNetwork
                 m_Refreshing = False
                 Dim NewClient As FileTransfer = New FileTransfer
                 NewClient.TcpConnection = ConnectedTCPClient
-                NewClient.TransferName = "RCV" & (AcceptedClients.Count + 1)
-                AcceptedClients.Add(NewClient)
-                NewClient.TransferID = AcceptedClients.IndexOf(NewClient)
+                SyncLock AcceptedClients
+                    NewClient.TransferName = "RCV" & (AcceptedClients.Count + 1)
+                    AcceptedClients.Add(NewClient)
+                    NewClient.TransferID = AcceptedClients.IndexOf(NewClient)
+                End SyncLock
                 MainForm.WriteLog("New host connected/" & NewClient.RemoteEndPoint & " - Remote Port/" & Now.ToString("hh:mm:ss tt"), NewClient.TransferName)
                 MainForm.WriteLog("Establishing TCP Connection/" & NewClient.LocalEndPoint & " - Local Port/" & Now.ToString("hh:mm:ss tt"), NewClient.TransferName)
                 ReceiveFileFromClient(NewClient)
@@ -283,22 +287,35 @@ Public Class GoodLanNetwork
     End Sub
 
     Private Sub StartReceivingFile(ByVal ConnectionFromClient As FileTransfer)
-        Dim networkStream As NetworkStream = ConnectionFromClient.TcpConnection.GetStream()
-        Dim ProgressTextReceive As Label
-        Dim fileDetails(256) As Byte
-        networkStream.Read(fileDetails, 0, fileDetails.Length)
+        Try
+            Dim networkStream As NetworkStream = ConnectionFromClient.TcpConnection.GetStream()
+            Dim ProgressTextReceive As Label
+            Dim fileDetails(256) As Byte
+            Dim fileInfo As String = EMPTY_STRING
+            ' The details end with "/END" and may take more than one read
+            Do
+                Dim BytesRead As Integer = networkStream.Read(fileDetails, 0, fileDetails.Length)
+                If BytesRead = 0 Then Exit Do
+                fileInfo &= System.Text.Encoding.ASCII.GetString(fileDetails, 0, BytesRead)
+            Loop Until fileInfo.EndsWith("/END")
 
-        Dim fileInfo As String = System.Text.Encoding.ASCII.GetString(fileDetails)
-        Dim fileDetailsArray As String() = fileInfo.Split("/")
-        ConnectionFromClient.FilePath = fileDetailsArray(6)
-        ConnectionFromClient.FileName = fileDetailsArray(4)
-        ConnectionFromClient.FileSize = fileDetailsArray(5)
-        ProgressTextReceive = MainForm.FillFileInfo(fileInfo, True)
+            Dim fileDetailsArray As String() = fileInfo.Split("/")
+            ConnectionFromClient.FilePath = fileDetailsArray(6)
+            ConnectionFromClient.FileName = fileDetailsArray(4)
+            ConnectionFromClient.FileSize = fileDetailsArray(5)
+            ProgressTextReceive = MainForm.FillFileInfo(fileInfo, True)
 
-        MainForm.WriteLog("Receiving file details from " & ConnectionFromClient.RemoteEndPoint &
-                          "/Waiting for response/" & Now.ToString("hh:mm:ss tt"), ConnectionFromClient.TransferName)
+            MainForm.WriteLog("Receiving file details from " & ConnectionFromClient.RemoteEndPoint &
+                              "/Waiting for response/" & Now.ToString("hh:mm:ss tt"), ConnectionFromClient.TransferName)
 
-        ConnectionFromClient.ProgressLabel = ProgressTextReceive
+            ConnectionFromClient.ProgressLabel = ProgressTextReceive
+        Catch ex As Exception
+            ' Details that can't be read end this connection alone, and it leaves no row behind
+            SyncLock AcceptedClients
+                AcceptedClients.Remove(ConnectionFromClient)
+            End SyncLock
+            ConnectionFromClient.TcpConnection.Close()
+        End Try
     End Sub
 
     Public Sub FileAccepted(ByVal TransferID As Integer)
@@ -313,11 +330,13 @@ Public Class GoodLanNetwork
 
     Private Sub SendNoConfirmation(ByVal TransferID As Integer)
         Dim ThisClient As New FileTransfer
-        For Each ConnectingClient As FileTransfer In AcceptedClients
-            If AcceptedClients.IndexOf(ConnectingClient) = TransferID Then
-                ThisClient = ConnectingClient
-            End If
-        Next
+        SyncLock AcceptedClients
+            For Each ConnectingClient As FileTransfer In AcceptedClients
+                If AcceptedClients.IndexOf(ConnectingClient) = TransferID Then
+                    ThisClient = ConnectingClient
+                End If
+            Next
+        End SyncLock
         If ThisClient.TcpConnection.Connected And ThisClient.TcpConnection.Client.Connected Then
             Try
                 Dim networkStream As NetworkStream = ThisClient.TcpConnection.GetStream()
@@ -330,6 +349,7 @@ Public Class GoodLanNetwork
                 Dim MessageReceived As String = System.Text.Encoding.ASCII.GetString(MessageByte)
                 MainForm.WriteLog("Remote Host : " & ThisClient.RemoteEndPoint & " says :/" & MessageReceived & "/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
                 MainForm.WriteLog("File Transfer Cancelled/TCP Connection Closed " & "/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
+                networkStream.Close()
             Catch ex As Exception
                 ShowError(ex.Message, "Send-No-Confirmation")
                 MainForm.WriteLog("TCP Connection lost " & "/" & ThisClient.RemoteEndPoint & "/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
@@ -358,12 +378,15 @@ Public Class GoodLanNetwork
 
     Private Sub SendConfirmation(ByVal TransferID As Integer)
         Dim ThisClient As New FileTransfer
-        For Each ConnectingClient As FileTransfer In AcceptedClients
-            If AcceptedClients.IndexOf(ConnectingClient) = TransferID Then
-                ThisClient = ConnectingClient
-            End If
-        Next
+        SyncLock AcceptedClients
+            For Each ConnectingClient As FileTransfer In AcceptedClients
+                If AcceptedClients.IndexOf(ConnectingClient) = TransferID Then
+                    ThisClient = ConnectingClient
+                End If
+            Next
+        End SyncLock
         If ThisClient.TcpConnection.Connected And ThisClient.TcpConnection.Client.Connected Then
+            Dim FLocation As IO.FileStream = Nothing
             Try
                 Dim FSize As Long = ThisClient.FileSize
                 Dim NetStream As NetworkStream = ThisClient.TcpConnection.GetStream()
@@ -386,7 +409,7 @@ Public Class GoodLanNetwork
                 End If
                 MainForm.UpdateFileName(TransferID, ResultFileName)
 
-                Dim FLocation As New IO.FileStream(m_MyApplicationPath & "\" & ResultFileName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+                FLocation = New IO.FileStream(m_MyApplicationPath & "\" & ResultFileName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
                 Dim GetMessageFileBuffer(BUFFER_SIZE) As Byte
                 Dim FPercent As Long
                 Dim FBytesReceived As Long = 0
@@ -399,7 +422,7 @@ Public Class GoodLanNetwork
                         FBytesReceived = FBytesReceived + FNumBytesRead
                         FPercent = ((FBytesReceived / FSize) * 100)
                         If FPercent Mod 1 = 0 Then
-                            ThisClient.ProgressLabel.Text = FPercent & " %"
+                            MainForm.Invoke(Sub() ThisClient.ProgressLabel.Text = FPercent & " %")
                             ThisClient.ProgressLabel.Tag = FBytesReceived
                         End If
                         FLocation.Write(GetMessageFileBuffer, 0, FNumBytesRead)
@@ -416,7 +439,7 @@ Public Class GoodLanNetwork
                 FLocation.Flush()
                 FLocation.Close()
                 If FBytesReceived >= ThisClient.FileSize Then
-                    ThisClient.ProgressLabel.Text = "Completed"
+                    MainForm.Invoke(Sub() ThisClient.ProgressLabel.Text = "Completed")
                     MainForm.WriteLog("File transfer completed /" & "TCP Connection Closed/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
                     MainForm.UpdateTransferStatus(False, TransferID, "Completed")
                 Else
@@ -434,6 +457,8 @@ Public Class GoodLanNetwork
                     MainForm.UpdateTransferStatus(False, TransferID, "Lost Connection")
                     ThisClient.ProgressLabel.Text = "Lost Connection"
                 End If
+            Finally
+                If FLocation IsNot Nothing Then FLocation.Close()
             End Try
         Else
             If Not Me.Refreshing Then
@@ -457,6 +482,7 @@ Public Class GoodLanNetwork
         Dim InfoToSend As String = m_UserName & "/" & m_HostName & "/" &
                                    ConnectionToServer.LocalEndPoint.ToString() & "/" & ConnectionToServer.RemoteEndPoint.ToString() & "/" &
                                    ConnectionToServer.FileName & "/" & ConnectionToServer.FileSize & "/" & ConnectionToServer.FilePath & "/" & "END"
+        Dim FLocation As IO.FileStream = Nothing
         Try
             Dim messageBytesFileDetails As Byte() = System.Text.Encoding.ASCII.GetBytes(InfoToSend)
             networkStream.Write(messageBytesFileDetails, 0, messageBytesFileDetails.Length)
@@ -468,7 +494,7 @@ Public Class GoodLanNetwork
             Dim MessageReceived As String = System.Text.Encoding.ASCII.GetString(bytesMessageReceived)
 
             If Mid(MessageReceived, 1, 2) = "OK" Then
-                Dim FLocation As New IO.FileStream(ConnectionToServer.FilePath & "\" & ConnectionToServer.FileName,
+                FLocation = New IO.FileStream(ConnectionToServer.FilePath & "\" & ConnectionToServer.FileName,
                                                     IO.FileMode.Open, IO.FileAccess.Read)
                 Dim GetMessageFileBuffer(BUFFER_SIZE) As Byte
                 Dim FBytesSend As Long
@@ -484,7 +510,7 @@ Public Class GoodLanNetwork
                         BinaryWritter.Flush()
                         FPercent = ((FBytesSend / FSize) * 100)
                         If FPercent Mod 1 = 0 Then
-                            ConnectionToServer.ProgressLabel.Text = FPercent & " %"
+                            MainForm.Invoke(Sub() ConnectionToServer.ProgressLabel.Text = FPercent & " %")
                             ConnectionToServer.ProgressLabel.Tag = FBytesSend
                         End If
                     End If
@@ -493,7 +519,7 @@ Public Class GoodLanNetwork
                 If FBytesSend >= FSize Then
                     MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Completed")
                     MainForm.WriteLog("File transfer completed " & "/TCP Connection closed/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
-                    ConnectionToServer.ProgressLabel.Text = "Completed"
+                    MainForm.Invoke(Sub() ConnectionToServer.ProgressLabel.Text = "Completed")
                 Else
                     MainForm.WriteLog("TCP Connection lost " & "/" & ConnectionToServer.LocalEndPoint & "/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
                     MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Incomplete file")
@@ -508,6 +534,7 @@ Public Class GoodLanNetwork
                 Dim MessageSend = System.Text.Encoding.ASCII.GetBytes("Sorry for disturbing.")
                 networkStream.Write(MessageSend, 0, MessageSend.Length)
                 networkStream.Flush()
+                networkStream.Close()
             Else
                 MainForm.WriteLog("TCP Connection lost " & "/" & ConnectionToServer.LocalEndPoint & "/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
                 MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Lost Connection")
@@ -527,6 +554,8 @@ Public Class GoodLanNetwork
                 MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Error")
                 ConnectionToServer.ProgressLabel.Text = "Error"
             End If
+        Finally
+            If FLocation IsNot Nothing Then FLocation.Close()
         End Try
     End Sub
 

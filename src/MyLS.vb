@@ -49,9 +49,8 @@ Public Class MyLS
         'Load processes
         SelectedRow = -1
         PreviousSelectedRow = -1
-        ' Turning this off lets the property, size and height assignments in AddNewRow run from a
-        ' non-UI thread without raising an exception. Only Controls.Add is marshalled through
-        ' Invoke.
+        ' AddNewRow hands itself to the table's thread; other callers may still change cells from
+        ' a non-UI thread.
         CheckForIllegalCrossThreadCalls = False
     End Sub
     Private Sub MyLS_Click(sender As Object, e As EventArgs) Handles MyBase.Click
@@ -109,6 +108,10 @@ Public Class MyLS
         End If
     End Sub
     Public Function AddNewRow(ByVal UserAndHost As String, ByVal SourceIP As String, ByVal DestinationIP As String, ByVal FileName As String, ByVal FileSize As String, ByVal TransferStatus As String) As Integer
+        ' The row is made on the table's thread
+        If Me.InvokeRequired Then
+            Return Me.Invoke(Function() AddNewRow(UserAndHost, SourceIP, DestinationIP, FileName, FileSize, TransferStatus))
+        End If
         Dim NewRowYPosition As Integer
 
         ' RowCount is the 1-based number of the row being added. It sets the label position, the

@@ -15,6 +15,7 @@ Public Class MyLabel
         End Get
         Set(value As String)
             m_Text = value
+            MyBase.Text = value
             ' Repaint at once, not on the next queued paint.
             Me.Refresh()
         End Set

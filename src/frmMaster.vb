@@ -28,6 +28,12 @@ Public Class FrmMaster
     ''' </summary>
     Private Sub ShowNetworkDetails()
 
+        ' Controls are changed on the form's thread
+        If Me.InvokeRequired Then
+            Me.Invoke(Sub() ShowNetworkDetails())
+            Return
+        End If
+
         ' Populate host details onto the text boxes
         txtHostName.Text = myNetwork.HostName
         txtUserName.Text = myNetwork.UserName
@@ -54,6 +60,13 @@ Public Class FrmMaster
     ''' Function to clear host details in case of a refresh / main form load
     ''' </summary>
     Private Sub ClearDetails()
+
+        ' Controls are changed on the form's thread. The tabs are asked, as they know that thread
+        ' while Load still runs, and the form may not yet.
+        If TabDetails.InvokeRequired Then
+            TabDetails.Invoke(Sub() ClearDetails())
+            Return
+        End If
 
         txtHostName.Text = EMPTY_STRING
         txtUserName.Text = EMPTY_STRING
@@ -91,8 +104,7 @@ Public Class FrmMaster
 
         ' Get network details of the host
         Dim GetHostThread As New Thread(AddressOf GetHostDetails)
-        ' GetHostDetails runs off the UI thread and writes controls directly, which the
-        ' cross-thread check setting above permits.
+        ' GetHostDetails runs off the UI thread and hands its control changes to the form's thread.
         GetHostThread.Start()
 
         Dim ShowAboutThread As New Thread(AddressOf LoadAbout)
@@ -105,6 +117,13 @@ Public Class FrmMaster
     ''' Load About Page from resources
     ''' </summary>
     Private Sub LoadAbout()
+        ' Controls are changed on the form's thread. The tabs are asked, as they know that thread
+        ' while Load still runs, and the form may not yet.
+        If TabDetails.InvokeRequired Then
+            TabDetails.Invoke(Sub() LoadAbout())
+            Return
+        End If
+
         ' Show about page in the RTB's text
         RtbAbout.Rtf = My.Resources.AboutPage
 
@@ -238,17 +257,17 @@ Public Class FrmMaster
                 myNetwork.GetPublicIP()
                 ' Only replaced when Connected. Otherwise the value set in ShowNetworkDetails
                 ' stays, or "N/A" if an exception is raised.
-                txtPublicIP.Text = myNetwork.PublicIPAddress
+                Me.Invoke(Sub() txtPublicIP.Text = myNetwork.PublicIPAddress)
             End If
 
         Catch ex As Exception
             ' If unable to retrieve public IP address of the host, show 'N/A' in the Public IP field
-            txtPublicIP.Text = "N/A"
+            Me.Invoke(Sub() txtPublicIP.Text = "N/A")
 
         End Try
 
         ' Enable refresh button when host details retrieved
-        ButRefresh.Enabled = True
+        Me.Invoke(Sub() ButRefresh.Enabled = True)
 
     End Sub
 
@@ -318,6 +337,12 @@ Public Class FrmMaster
     ''' Updates port on which the host is listening on.
     ''' </summary>
     Public Sub UpdatePortNumber()
+
+        ' Controls are changed on the form's thread
+        If Me.InvokeRequired Then
+            Me.Invoke(Sub() UpdatePortNumber())
+            Return
+        End If
 
         ' Show host name and port to listen to
         MyBase.Text = "Good LAN ( " & myNetwork.HostIPAddress & " : " & myNetwork.PortToListen & " ) "
@@ -481,9 +506,9 @@ Public Class FrmMaster
 
         ' Show file size as kb, mb or gb
         Dim FileSizeReading As Double
-        Dim ReturnFileSize As String = ""
+        Dim ReturnFileSize As String = TransferFileSize & " bytes"
 
-        ' A size of 1024 bytes or less fails every test and returns an empty string. For example,
+        ' A size of 1024 bytes or less fails every test and stays in bytes. For example,
         ' 5,242,880 bytes gives 5120 KB, then 5.00 MB.
         If TransferFileSize / 1024 > 1 Then
             FileSizeReading = (TransferFileSize / 1024)

@@ -2,8 +2,17 @@ Public Class FrmMasterTests
 
     <Fact>
     Sub StartShowsNetworkDetailsAndListens()
-        Dim Form As FrmMaster = ShowMaster()
+        ' Host details, the caption and the about page are written on the form's thread
+        Dim Form As New FrmMaster
+        Dim Writers As New List(Of Threading.Thread)
+        For Each Field As Control In {Form, Form.txtHostName, Form.txtPublicIP, Form.TxtGoodLAN}
+            AddHandler Field.TextChanged, Sub() Writers.Add(Threading.Thread.CurrentThread)
+        Next
+        AddHandler Form.ButRefresh.EnabledChanged, Sub() Writers.Add(Threading.Thread.CurrentThread)
+        Form.Show()
+        ShowMaster(Form)
         Try
+            WaitFor(Function() Form.TxtGoodLAN.Text <> "")
             Assert.Equal(HostIP, Form.txtIPAddress.Text)
             Assert.Equal(Dns.GetHostName, Form.txtHostName.Text)
             Dim Mask As String = NetworkInformation.NetworkInterface.GetAllNetworkInterfaces.SelectMany(Function(Card) Card.GetIPProperties.UnicastAddresses).First(Function(Info) Info.Address.ToString = HostIP).IPv4Mask.ToString
@@ -26,6 +35,7 @@ Public Class FrmMasterTests
             Assert.Equal("Waiting", Form.MyLSReceiving.Rows(0).Column7Value.Text)
             Assert.NotEmpty(Resizers)
             Assert.All(Resizers, Sub(Resizer) Assert.Same(Threading.Thread.CurrentThread, Resizer))
+            Assert.All(Writers, Sub(Writer) Assert.Same(Threading.Thread.CurrentThread, Writer))
         Finally
             CloseAll(Form)
         End Try

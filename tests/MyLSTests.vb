@@ -33,6 +33,21 @@ Public Class MyLSTests
         Assert.Empty(Table.Rows)
         Assert.Equal(0, Table.AddNewRow("u@h", "s", "d", "c.bin", "2.00 KB:2048", "Waiting"))
         Assert.Equal("1.", Table.Rows(0).Column1Value.Text)
+
+        ' A cell's new text raises TextChanged
+        Dim Changed As Boolean
+        AddHandler Table.Rows(0).Column2Value.TextChanged, Sub() Changed = True
+        Table.Rows(0).Column2Value.Text = "v@w"
+        Assert.True(Changed)
+
+        ' A row added from another thread to the table in view is made on the table's thread
+        Form.TabDetails.SelectedTab = Form.TabFiles
+        Dim Writers As New List(Of Threading.Thread)
+        AddHandler Table.Controls("Column7").ControlAdded, Sub(Column, Added) AddHandler Added.Control.TextChanged, Sub() Writers.Add(Threading.Thread.CurrentThread)
+        Call New Threading.Thread(Sub() Table.AddNewRow("u@h", "s", "d", "e.bin", "3.00 KB:3072", "Waiting")).Start()
+        WaitFor(Function() Table.Rows.Count = 2)
+        Assert.NotEmpty(Writers)
+        Assert.All(Writers, Sub(Writer) Assert.Same(Threading.Thread.CurrentThread, Writer))
     End Sub
 
     <Fact>

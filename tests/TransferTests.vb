@@ -12,15 +12,25 @@ Public Class TransferTests
 
     ' Fills what the file chooser and the text boxes would hold, clicks Send file and waits for
     ' the receiver's row
-    Private Function Offer(Optional SenderRefreshing As Boolean = False) As MyLS.MyRows
+    Private Function Offer(Optional SenderRefreshing As Boolean = False, Optional Subfolder As String = "", Optional Details As String = Nothing) As MyLS.MyRows
         Sender = ShowMaster()
         Receiver = ShowMaster()
+        If Details IsNot Nothing Then
+            ' Another host sends these details first, and the receiver ends that connection
+            Using Client As New TcpClient(HostIP, Port(Receiver))
+                Client.Client.Send(Text.Encoding.ASCII.GetBytes(Details))
+                Client.Client.Shutdown(SocketShutdown.Send)
+                WaitFor(Function() Client.Client.Poll(0, SelectMode.SelectRead))
+                Assert.Equal(0, Client.Client.Receive(New Byte(0) {}))
+            End Using
+        End If
+        Dim Source As String = IO.Path.Combine(Folder, Subfolder)
         Call New Random(1).NextBytes(Content)
-        IO.Directory.CreateDirectory(Folder)
-        IO.File.WriteAllBytes(IO.Path.Combine(Folder, Name), Content)
-        Sender.TxtChooser.Text = IO.Path.Combine(Folder, Name)
+        IO.Directory.CreateDirectory(Source)
+        IO.File.WriteAllBytes(IO.Path.Combine(Source, Name), Content)
+        Sender.TxtChooser.Text = IO.Path.Combine(Source, Name)
         Sender.TxtChooser.Tag = Name
-        Sender.LblChooser.Tag = Folder
+        Sender.LblChooser.Tag = Source
         Sender.txtFileSize.Tag = Content.Length.ToString
         Sender.TxtSendIP.Text = HostIP
         Sender.TxtSendPort.Text = Port(Receiver)
@@ -42,6 +52,11 @@ Public Class TransferTests
         Assert.Equal(Name, Row.Column5Value.Text)
         Assert.Equal(Content.Length.ToString, Row.Column6Value.Tag)
 
+        ' Progress and status are shown on the forms' thread
+        Dim Writers As New List(Of Threading.Thread)
+        For Each Status As Label In {Row.Column7Value, Sender.MyLSSending.Rows(0).Column7Value}
+            AddHandler Status.TextChanged, Sub() Writers.Add(Threading.Thread.CurrentThread)
+        Next
         Network(Receiver).FileAccepted(0)
         WaitFor(Function() Row.Column1Value.Tag = "Completed" AndAlso Sender.MyLSSending.Rows(0).Column1Value.Tag = "Completed")
         Assert.Equal(Content, IO.File.ReadAllBytes(ReceivedPath(Name)))
@@ -49,6 +64,17 @@ Public Class TransferTests
             Assert.Equal("Completed", Done.Column7Value.Text)
             Assert.Equal(CLng(Content.Length), CLng(Done.Column7Value.Tag))
         Next
+        Assert.NotEmpty(Writers)
+        Assert.All(Writers, Sub(Writer) Assert.Same(Threading.Thread.CurrentThread, Writer))
+    End Sub
+
+    <Fact>
+    Sub LongDetailsAreReadWholeAndUnreadableOnesEndOnlyTheirConnection()
+        ' From a long folder, the file details are longer than one read of the receiver's buffer
+        Dim Row As MyLS.MyRows = Offer(Subfolder:=New String("f"c, 200), Details:="not file details")
+        Network(Receiver).FileAccepted(0)
+        WaitFor(Function() Row.Column1Value.Tag = "Completed")
+        Assert.Equal(Content, IO.File.ReadAllBytes(ReceivedPath(Name)))
     End Sub
 
     <Fact>
