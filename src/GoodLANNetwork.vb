@@ -422,7 +422,8 @@ Public Class GoodLanNetwork
                         FBytesReceived = FBytesReceived + FNumBytesRead
                         FPercent = ((FBytesReceived / FSize) * 100)
                         If FPercent Mod 1 = 0 Then
-                            MainForm.Invoke(Sub() ThisClient.ProgressLabel.Text = FPercent & " %")
+                            ' The form's thread is asked only when the shown percentage changes
+                            If ThisClient.ProgressLabel.Text <> FPercent & " %" Then MainForm.Invoke(Sub() ThisClient.ProgressLabel.Text = FPercent & " %")
                             ThisClient.ProgressLabel.Tag = FBytesReceived
                         End If
                         FLocation.Write(GetMessageFileBuffer, 0, FNumBytesRead)
@@ -510,7 +511,8 @@ Public Class GoodLanNetwork
                         BinaryWritter.Flush()
                         FPercent = ((FBytesSend / FSize) * 100)
                         If FPercent Mod 1 = 0 Then
-                            MainForm.Invoke(Sub() ConnectionToServer.ProgressLabel.Text = FPercent & " %")
+                            ' The form's thread is asked only when the shown percentage changes
+                            If ConnectionToServer.ProgressLabel.Text <> FPercent & " %" Then MainForm.Invoke(Sub() ConnectionToServer.ProgressLabel.Text = FPercent & " %")
                             ConnectionToServer.ProgressLabel.Tag = FBytesSend
                         End If
                     End If
