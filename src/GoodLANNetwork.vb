@@ -7,7 +7,7 @@ Public Class GoodLanNetwork
     Private m_HostIPAddress As String
     Private m_SubnetMask As String
     Private m_Gateway As String
-    Private m_DNSServer As String
+    Private m_DNSServers As String
     Private m_PublicIPAddress As String
     Private m_PortToListen As String
     Private m_Connected As Boolean
@@ -87,7 +87,7 @@ Public Class GoodLanNetwork
 
     Public ReadOnly Property DNSServers As String
         Get
-            Return m_DNSServer
+            Return m_DNSServers
         End Get
     End Property
 
@@ -117,7 +117,7 @@ Public Class GoodLanNetwork
         m_HostIPAddress = EMPTY_STRING
         m_SubnetMask = EMPTY_STRING
         m_Gateway = EMPTY_STRING
-        m_DNSServer = EMPTY_STRING
+        m_DNSServers = EMPTY_STRING
         m_PublicIPAddress = EMPTY_STRING
         m_PortToListen = "N/A"
         m_Connected = False
@@ -126,13 +126,13 @@ Public Class GoodLanNetwork
 
     Public Sub GetNetworkDetails()
         Dim myConnectionName As String = "N/A"
-        Dim allIPAddresses As IPAddress
+        Dim eachIPAddress As IPAddress
         ResetAttributes()
         m_HostName = Dns.GetHostName
         m_UserName = SystemInformation.UserName
-        For Each allIPAddresses In Dns.GetHostEntry(m_HostName).AddressList
-            If allIPAddresses.AddressFamily = Sockets.AddressFamily.InterNetwork Then
-                m_HostIPAddress = allIPAddresses.ToString()
+        For Each eachIPAddress In Dns.GetHostEntry(m_HostName).AddressList
+            If eachIPAddress.AddressFamily = Sockets.AddressFamily.InterNetwork Then
+                m_HostIPAddress = eachIPAddress.ToString()
                 Dim allNetworkCards As NetworkInformation.NetworkInterface()
                 allNetworkCards = NetworkInformation.NetworkInterface.GetAllNetworkInterfaces
                 Dim eachNetworkCard As NetworkInformation.NetworkInterface
@@ -140,7 +140,7 @@ Public Class GoodLanNetwork
                     Dim each_IPInfo As NetworkInformation.UnicastIPAddressInformation
                     For Each each_IPInfo In eachNetworkCard.GetIPProperties.UnicastAddresses
                         If each_IPInfo.Address.AddressFamily = Sockets.AddressFamily.InterNetwork _
-                            AndAlso allIPAddresses.Equals(each_IPInfo.Address) Then
+                            AndAlso eachIPAddress.Equals(each_IPInfo.Address) Then
                             m_SubnetMask = each_IPInfo.IPv4Mask.ToString
                             myConnectionName = eachNetworkCard.Name
                             Dim eachNetworkCardIPDetails As NetworkInformation.IPInterfaceProperties = eachNetworkCard.GetIPProperties
@@ -149,10 +149,10 @@ Public Class GoodLanNetwork
                             Next
                             For dnsIndex = 0 To eachNetworkCardIPDetails.DnsAddresses.Count - 1
                                 If dnsIndex > 0 Then
-                                    m_DNSServer = m_DNSServer & vbNewLine & vbNewLine &
+                                    m_DNSServers = m_DNSServers & vbNewLine & vbNewLine &
                                         eachNetworkCardIPDetails.DnsAddresses(dnsIndex).ToString
                                 Else
-                                    m_DNSServer = eachNetworkCardIPDetails.DnsAddresses(dnsIndex).ToString
+                                    m_DNSServers = eachNetworkCardIPDetails.DnsAddresses(dnsIndex).ToString
                                 End If
                             Next
                         End If
@@ -282,8 +282,8 @@ Public Class GoodLanNetwork
 #Region "_Receive_"
 
     Private Sub ReceiveFileFromClient(ByVal NewClient As FileTransfer)
-        Dim NewAcceptedClients As New Threading.Thread(AddressOf StartReceivingFile)
-        NewAcceptedClients.Start(NewClient)
+        Dim ReceiveNow As New Threading.Thread(AddressOf StartReceivingFile)
+        ReceiveNow.Start(NewClient)
     End Sub
 
     Private Sub StartReceivingFile(ByVal ConnectionFromClient As FileTransfer)
@@ -340,8 +340,8 @@ Public Class GoodLanNetwork
         If ThisClient.TcpConnection.Connected And ThisClient.TcpConnection.Client.Connected Then
             Try
                 Dim networkStream As NetworkStream = ThisClient.TcpConnection.GetStream()
-                Dim MessageA As Byte() = System.Text.Encoding.ASCII.GetBytes("NO")
-                networkStream.Write(MessageA, 0, MessageA.Length)
+                Dim MessageSend As Byte() = System.Text.Encoding.ASCII.GetBytes("NO")
+                networkStream.Write(MessageSend, 0, MessageSend.Length)
                 networkStream.Flush()
                 MainForm.WriteLog("Sending Response : NO/Cancelling Transfer/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
                 Dim MessageByte As Byte() = New Byte(256) {}
@@ -391,8 +391,8 @@ Public Class GoodLanNetwork
                 Dim FSize As Long = ThisClient.FileSize
                 Dim NetStream As NetworkStream = ThisClient.TcpConnection.GetStream()
                 Dim BinaryReader As IO.BinaryReader = New IO.BinaryReader(NetStream)
-                Dim MessageA As Byte() = System.Text.Encoding.ASCII.GetBytes("OK")
-                NetStream.Write(MessageA, 0, MessageA.Length)
+                Dim MessageSend As Byte() = System.Text.Encoding.ASCII.GetBytes("OK")
+                NetStream.Write(MessageSend, 0, MessageSend.Length)
                 NetStream.Flush()
                 MainForm.WriteLog("Sending Response: OK/Waiting for File/" & Now.ToString("hh:mm:ss tt"), ThisClient.TransferName)
 
@@ -477,7 +477,7 @@ Public Class GoodLanNetwork
 
     Private Sub SendFileNow(ByVal ConnectionToServer As FileTransfer)
         Dim networkStream As NetworkStream = ConnectionToServer.TcpConnection.GetStream()
-        Dim BinaryWritter As IO.BinaryWriter = New IO.BinaryWriter(networkStream)
+        Dim BinaryWriter As IO.BinaryWriter = New IO.BinaryWriter(networkStream)
         Dim FSize As Long = ConnectionToServer.FileSize
         Dim FPercent As Long
         Dim InfoToSend As String = m_UserName & "/" & m_HostName & "/" &
@@ -499,16 +499,16 @@ Public Class GoodLanNetwork
                                                     IO.FileMode.Open, IO.FileAccess.Read)
                 Dim GetMessageFileBuffer(BUFFER_SIZE) As Byte
                 Dim FBytesSend As Long
-                Dim FBytesReceived As Integer = 1
+                Dim FBytesRead As Integer = 1
                 MainForm.WriteLog("Received reply : OK " & "/Preparing File/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
                 MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Sending")
                 MainForm.WriteLog("Sending File/File Name : " & ConnectionToServer.FileName & " , File size : " & ConnectionToServer.FileSizeText & "/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
-                While FBytesReceived > 0
-                    FBytesReceived = FLocation.Read(GetMessageFileBuffer, 0, GetMessageFileBuffer.Length)
-                    FBytesSend = FBytesSend + FBytesReceived
-                    If FBytesReceived > 0 Then
-                        BinaryWritter.Write(GetMessageFileBuffer, 0, FBytesReceived)
-                        BinaryWritter.Flush()
+                While FBytesRead > 0
+                    FBytesRead = FLocation.Read(GetMessageFileBuffer, 0, GetMessageFileBuffer.Length)
+                    FBytesSend = FBytesSend + FBytesRead
+                    If FBytesRead > 0 Then
+                        BinaryWriter.Write(GetMessageFileBuffer, 0, FBytesRead)
+                        BinaryWriter.Flush()
                         FPercent = ((FBytesSend / FSize) * 100)
                         If FPercent Mod 1 = 0 Then
                             ' The form's thread is asked only when the shown percentage changes
@@ -517,7 +517,7 @@ Public Class GoodLanNetwork
                         End If
                     End If
                 End While
-                BinaryWritter.Close()
+                BinaryWriter.Close()
                 If FBytesSend >= FSize Then
                     MainForm.UpdateTransferStatus(True, ConnectionToServer.TransferID, "Completed")
                     MainForm.WriteLog("File transfer completed " & "/TCP Connection closed/" & Now.ToString("hh:mm:ss tt"), ConnectionToServer.TransferName)
