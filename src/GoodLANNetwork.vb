@@ -289,7 +289,6 @@ Public Class GoodLanNetwork
     Private Sub StartReceivingFile(ByVal ConnectionFromClient As FileTransfer)
         Try
             Dim networkStream As NetworkStream = ConnectionFromClient.TcpConnection.GetStream()
-            Dim ProgressTextReceive As Label
             Dim fileDetails(256) As Byte
             Dim fileInfo As String = EMPTY_STRING
             ' The details end with "/END" and may take more than one read
@@ -303,12 +302,10 @@ Public Class GoodLanNetwork
             ConnectionFromClient.FilePath = fileDetailsArray(6)
             ConnectionFromClient.FileName = fileDetailsArray(4)
             ConnectionFromClient.FileSize = fileDetailsArray(5)
-            ProgressTextReceive = MainForm.FillFileInfo(fileInfo, True)
+            ConnectionFromClient.ProgressLabel = MainForm.FillFileInfo(fileInfo, True)
 
             MainForm.WriteLog("Receiving file details from " & ConnectionFromClient.RemoteEndPoint &
                               "/Waiting for response/" & Now.ToString("hh:mm:ss tt"), ConnectionFromClient.TransferName)
-
-            ConnectionFromClient.ProgressLabel = ProgressTextReceive
         Catch ex As Exception
             ' Details that can't be read end this connection alone, and it leaves no row behind
             SyncLock AcceptedClients
