@@ -135,11 +135,11 @@ Public Class FrmMaster
     ''' <summary>
     ''' Writes an entry to the log list, grouped by the given group name
     ''' </summary>
-    Public Sub WriteLog(LogConetnt As String, GroupName As String)
+    Public Sub WriteLog(LogContent As String, GroupName As String)
 
         ' The entry is made on the form's thread
         If Me.InvokeRequired Then
-            Me.Invoke(Sub() WriteLog(LogConetnt, GroupName))
+            Me.Invoke(Sub() WriteLog(LogContent, GroupName))
             Return
         End If
 
@@ -168,7 +168,7 @@ Public Class FrmMaster
         End If
 
         ' Split log content into event, result and time
-        LogParts = LogConetnt.Split("/"c)
+        LogParts = LogContent.Split("/"c)
 
         ' The entry number is the running count, not the item's index in the list.
         LogItem.Text = CStr(LogNumber)
@@ -495,8 +495,8 @@ Public Class FrmMaster
     ''' <summary>
     ''' Shows any information to the user
     ''' </summary>
-    Public Sub ShowInfo(ByVal ErrorMessage As String, ErrorCaption As String)
-        MessageBox.Show(ErrorMessage, ErrorCaption & " -> GL - " & myNetwork.HostIPAddress & " : " & myNetwork.PortToListen, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    Public Sub ShowInfo(ByVal InfoMessage As String, InfoCaption As String)
+        MessageBox.Show(InfoMessage, InfoCaption & " -> GL - " & myNetwork.HostIPAddress & " : " & myNetwork.PortToListen, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>
@@ -653,15 +653,15 @@ Public Class FrmMaster
             Else
                 ' Calculate progress in percentage of download
                 Dim TotalSize As Long = MyLSReceiving.Rows(RowIndex).Column6Value.Tag
-                Dim BytesSent As Long = MyLSReceiving.Rows(RowIndex).Column7Value.Tag
+                Dim BytesReceived As Long = MyLSReceiving.Rows(RowIndex).Column7Value.Tag
 
                 ' Same calculation as for sending. A zero total size gives a non-numeric
                 ' percentage rather than a divide error.
-                Dim TransferPercentage As Double = BytesSent / TotalSize * 100
+                Dim TransferPercentage As Double = BytesReceived / TotalSize * 100
 
                 ' The file name comes from the Tag, not the Text, because UpdateFileName writes a
                 ' changed name there when the file already exists.
-                Dim ProgressInfo As String = "Bytes Received = " & BytesSent & " out of  " & TotalSize & Environment.NewLine & Environment.NewLine & "File name = " & MyLSReceiving.Rows(RowIndex).Column5Value.Tag & Environment.NewLine & Environment.NewLine & "Progress = " & TransferPercentage.ToString("0") & " %" & Environment.NewLine & Environment.NewLine & "Status = " & MyLSReceiving.Rows(RowIndex).Column1Value.Tag
+                Dim ProgressInfo As String = "Bytes Received = " & BytesReceived & " out of  " & TotalSize & Environment.NewLine & Environment.NewLine & "File name = " & MyLSReceiving.Rows(RowIndex).Column5Value.Tag & Environment.NewLine & Environment.NewLine & "Progress = " & TransferPercentage.ToString("0") & " %" & Environment.NewLine & Environment.NewLine & "Status = " & MyLSReceiving.Rows(RowIndex).Column1Value.Tag
 
                 ShowInfo(ProgressInfo, "Receiving Progress")
 
