@@ -64,13 +64,13 @@ Public Class MyLS
     Private Sub CellClicked(ByVal Sender As System.Object, ByVal e As System.EventArgs)
         ' Every cell label is named "Txt_<row>_<column>" with a 1-based row, so part 1 minus one
         ' is the index into Rows. For example, "Txt_3_5" gives index 2.
-        Dim ObjectName As String() = CType(CType(Sender, Label).Name, String).Split("_")
-        SelectedRow = CType(ObjectName.GetValue(1), Integer) - 1
+        Dim ObjectName As String() = CType(Sender, Label).Name.Split("_")
+        SelectedRow = CInt(ObjectName(1)) - 1
         HighLightRow(SelectedRow)
     End Sub
     Private Sub CellDoubleClicked(ByVal Sender As System.Object, ByVal e As System.EventArgs)
-        Dim ObjectName As String() = CType(CType(Sender, Label).Name, String).Split("_")
-        SelectedRow = CType(ObjectName.GetValue(1), Integer) - 1
+        Dim ObjectName As String() = CType(Sender, Label).Name.Split("_")
+        SelectedRow = CInt(ObjectName(1)) - 1
         ' The index is zero-based, the same value AddNewRow returned for that row.
         RaiseEvent RowDoubleClicked(SelectedRow)
     End Sub
@@ -120,7 +120,7 @@ Public Class MyLS
         ' The header strip takes the first RowYPosition pixels, so the panels grow to cover the
         ' header plus RowCount rows. For example, when RowCount becomes 3 the height is 20 * 4 =
         ' 80, and the new labels sit at y = 60.
-        NewRowYPosition = CType(RowYPosition * (RowCount + 1), Integer)
+        NewRowYPosition = RowYPosition * (RowCount + 1)
 
         Dim NewRow As New MyRows
 
@@ -149,9 +149,9 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_1"
+            .Name = "Txt_" & RowCount & "_1"
             .Size = New Size(Me.Column1.Width, RowHeight)
-            .Text = CType(RowCount, String) & "."
+            .Text = RowCount & "."
             ' The first cell keeps the status passed in when the row was created, while the status
             ' column shows the same text.
             .Tag = TransferStatus
@@ -174,7 +174,7 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_2"
+            .Name = "Txt_" & RowCount & "_2"
             .Size = New Size(Me.Column2.Width, RowHeight)
             .Text = UserAndHost
             .TextAlign = ContentAlignment.TopLeft
@@ -196,7 +196,7 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_3"
+            .Name = "Txt_" & RowCount & "_3"
             .Size = New Size(Me.Column3.Width, RowHeight)
             .Text = SourceIP
             .TextAlign = ContentAlignment.TopLeft
@@ -218,7 +218,7 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_4"
+            .Name = "Txt_" & RowCount & "_4"
             .Size = New Size(Me.Column4.Width, RowHeight)
             .Text = DestinationIP
             .TextAlign = ContentAlignment.TopLeft
@@ -240,7 +240,7 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_5"
+            .Name = "Txt_" & RowCount & "_5"
             .Size = New Size(Me.Column5.Width, RowHeight)
             .Text = FileName
             ' The full file name is kept in Tag as well as Text, since Text may be shown cut short
@@ -259,17 +259,17 @@ Public Class MyLS
             Me.Column6.Controls.Add(nColumn6Value)
         End If
         With nColumn6Value
-            ' FileSize must contain the Chr(58) separator. The part before it is shown and the
+            ' FileSize must contain the ":" separator. The part before it is shown and the
             ' part after it goes into Tag. Without the separator, VariableSize(1) throws
             ' IndexOutOfRangeException.
-            Dim VariableSize() As String = FileSize.Split(CType(Chr(58), Char))
+            Dim VariableSize() As String = FileSize.Split(":"c)
             .AutoSize = False
             .AutoEllipsis = True
             .Padding = New Padding(3)
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_6"
+            .Name = "Txt_" & RowCount & "_6"
             .Size = New Size(Me.Column6.Width, RowHeight)
             .Text = VariableSize(0)
             .Tag = VariableSize(1)
@@ -293,7 +293,7 @@ Public Class MyLS
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             .BackColor = Color.White
             .Location = New Point(0, RowYPosition * RowCount)
-            .Name = "Txt_" & CType(RowCount, String) & "_7"
+            .Name = "Txt_" & RowCount & "_7"
             .Size = New Size(Me.Column7.Width, RowHeight)
             .Text = TransferStatus
             .TextAlign = ContentAlignment.TopLeft
