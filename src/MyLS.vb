@@ -1,7 +1,7 @@
 Public Class MyLS
 
     'Paran
-    Private Const m_COLUMN_WIDTH = 30
+    Private Const MINIMUM_COLUMN_WIDTH = 30
 
     'Variables
     Private Const RowHeight As Integer = 20
@@ -112,7 +112,7 @@ Public Class MyLS
         If Me.InvokeRequired Then
             Return Me.Invoke(Function() AddNewRow(UserAndHost, SourceIP, DestinationIP, FileName, FileSize, TransferStatus))
         End If
-        Dim NewRowYPosition As Integer
+        Dim NewColumnHeight As Integer
 
         ' RowCount is the 1-based number of the row being added. It sets the label position, the
         ' "Txt_" name and the serial text.
@@ -120,17 +120,17 @@ Public Class MyLS
         ' The header strip takes the first RowYPosition pixels, so the panels grow to cover the
         ' header plus RowCount rows. For example, when RowCount becomes 3 the height is 20 * 4 =
         ' 80, and the new labels sit at y = 60.
-        NewRowYPosition = RowYPosition * (RowCount + 1)
+        NewColumnHeight = RowYPosition * (RowCount + 1)
 
         Dim NewRow As New MyRows
 
-        Me.Column1.Height = NewRowYPosition
-        Me.Column2.Height = NewRowYPosition
-        Me.Column3.Height = NewRowYPosition
-        Me.Column4.Height = NewRowYPosition
-        Me.Column5.Height = NewRowYPosition
-        Me.Column6.Height = NewRowYPosition
-        Me.Column7.Height = NewRowYPosition
+        Me.Column1.Height = NewColumnHeight
+        Me.Column2.Height = NewColumnHeight
+        Me.Column3.Height = NewColumnHeight
+        Me.Column4.Height = NewColumnHeight
+        Me.Column5.Height = NewColumnHeight
+        Me.Column6.Height = NewColumnHeight
+        Me.Column7.Height = NewColumnHeight
 
         Dim nColumn1Value As New MyLabel
         ' The new label is added to its column through Invoke when the caller is not on the thread
@@ -350,9 +350,9 @@ Public Class MyLS
         ' the new width of the first column. For example, dropping 20 pixels right of x 30 with no
         ' scroll gives width 50.
         Dim NewColumnWidth As Integer = NewSplitPosition + Me.HorizontalScroll.Value
-        ' A drop that would make the column narrower than m_COLUMN_WIDTH is ignored and nothing
-        ' moves.
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        ' A drop that would make the column narrower than MINIMUM_COLUMN_WIDTH is ignored and
+        ' nothing moves.
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider1.Location = New Point(NewSplitPosition, Divider1.Location.Y)
             Column1.Width = NewColumnWidth
             ' Each later divider shifts by the same Xpos, and each column moves to its left
@@ -384,7 +384,7 @@ Public Class MyLS
         ' The column's left edge in content coordinates is the sum of the widths to its left. For
         ' example, Divider2 at 145 dropped with e.X = 20 and Column1 at 30 gives 165 - 30 = 135.
         Dim NewColumnWidth As Integer = (NewSplitPosition - Column1.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider2.Location = New Point(NewSplitPosition, Divider2.Location.Y)
             Column2.Width = NewColumnWidth
             Divider3.Location = New Point(Divider3.Location.X + Xpos, Divider3.Location.Y)
@@ -410,7 +410,7 @@ Public Class MyLS
         Dim Xpos As Integer = e.X
         Dim NewSplitPosition As Integer = Divider3.Location.X + Xpos
         Dim NewColumnWidth As Integer = (NewSplitPosition - Column1.Width - Column2.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider3.Location = New Point(NewSplitPosition, Divider3.Location.Y)
             Column3.Width = NewColumnWidth
             Divider4.Location = New Point(Divider4.Location.X + Xpos, Divider4.Location.Y)
@@ -434,7 +434,7 @@ Public Class MyLS
         Dim Xpos As Integer = e.X
         Dim NewSplitPosition As Integer = Divider4.Location.X + Xpos
         Dim NewColumnWidth As Integer = (NewSplitPosition - Column1.Width - Column2.Width - Column3.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider4.Location = New Point(NewSplitPosition, Divider4.Location.Y)
             Column4.Width = NewColumnWidth
             Divider5.Location = New Point(Divider5.Location.X + Xpos, Divider5.Location.Y)
@@ -456,7 +456,7 @@ Public Class MyLS
         Dim Xpos As Integer = e.X
         Dim NewSplitPosition As Integer = Divider5.Location.X + Xpos
         Dim NewColumnWidth As Integer = (NewSplitPosition - Column1.Width - Column2.Width - Column3.Width - Column4.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider5.Location = New Point(NewSplitPosition, Divider5.Location.Y)
             Column5.Width = NewColumnWidth
             Divider6.Location = New Point(Divider6.Location.X + Xpos, Divider6.Location.Y)
@@ -476,7 +476,7 @@ Public Class MyLS
         Dim Xpos As Integer = e.X
         Dim NewSplitPosition As Integer = Divider6.Location.X + Xpos
         Dim NewColumnWidth As Integer = (NewSplitPosition - Column1.Width - Column2.Width - Column3.Width - Column4.Width - Column5.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider6.Location = New Point(NewSplitPosition, Divider6.Location.Y)
             Column6.Width = NewColumnWidth
             Divider7.Location = New Point(Divider7.Location.X + Xpos, Divider7.Location.Y)
@@ -494,7 +494,7 @@ Public Class MyLS
         Dim MouseXPos As Integer = Divider7.Location.X + e.X
         ' The last column has nothing to its right, so only the divider and this width change.
         Dim NewColumnWidth As Integer = (MouseXPos - Column1.Width - Column2.Width - Column3.Width - Column4.Width - Column5.Width - Column6.Width) + Me.HorizontalScroll.Value
-        If NewColumnWidth >= m_COLUMN_WIDTH Then
+        If NewColumnWidth >= MINIMUM_COLUMN_WIDTH Then
             Divider7.Location = New Point(MouseXPos, Divider7.Location.Y)
             Column7.Width = NewColumnWidth
         End If
