@@ -1,5 +1,5 @@
 ''' <summary>
-''' 此 Label 能修改时自动重绘
+''' A Label that repaints as soon as its text is changed
 ''' </summary>
 Public Class MyLabel
     Inherits Label
